@@ -23,13 +23,9 @@ Public Class JobTests
         End Using
 
         gCamflaFile = Path.Combine(NewTempDir(), "missing.camfla")
-        Dim caption As String = Nothing
-        Answer(Sub(box)
-                   caption = box.Text
-                   PressAccept(box)
-               End Sub)
+        Dim shown As String() = AnswerMessageBox()
         Using fm_main As frmMain = OpenMain()
-            Assert.Equal("エラー", caption)
+            Assert.Equal("エラー", shown(0))
             Assert.True(fm_main.Visible)
         End Using
     End Sub
@@ -52,13 +48,9 @@ Public Class JobTests
         gCamflaData.Pattern(0).Frequency = 0
         gCamflaData.Pattern(1).Frequency = 0
         Using fm_main As frmMain = OpenMain()
-            Dim message As String = Nothing
-            Answer(Sub(box)
-                       message = MessageText(box)
-                       PressAccept(box)
-                   End Sub)
+            Dim shown As String() = AnswerMessageBox()
             fm_main.MenuItem7.PerformClick()
-            Assert.Equal("迷彩パターンの設定を行ってください", message)
+            Assert.Equal("迷彩パターンの設定を行ってください", shown(1))
             Assert.Null(fm_main.picWork.Image)
             Assert.False(fm_main.MenuItem2.Enabled)
         End Using
@@ -199,16 +191,10 @@ Public Class JobTests
     <Fact>
     Public Sub AboutShowsTheVersionBox()
         Using fm_main As frmMain = OpenMain()
-            Dim caption As String = Nothing
-            Dim message As String = Nothing
-            Answer(Sub(box)
-                       caption = box.Text
-                       message = MessageText(box)
-                       PressAccept(box)
-                   End Sub)
+            Dim shown As String() = AnswerMessageBox()
             fm_main.MenuItem10.PerformClick()
-            Assert.Equal("バージョン情報", caption)
-            Assert.StartsWith("迷彩もどき自動生成", message)
+            Assert.Equal("バージョン情報", shown(0))
+            Assert.StartsWith("迷彩もどき自動生成", shown(1))
         End Using
     End Sub
 

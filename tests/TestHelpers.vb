@@ -37,14 +37,23 @@ Module TestHelpers
                End Sub)
     End Sub
 
+    ''' <summary>
+    ''' Answers the next MessageBox with OK; the array then holds its caption and its text, as Mono's
+    ''' MessageBoxForm keeps it.
+    ''' </summary>
+    Public Function AnswerMessageBox() As String()
+        Dim shown(1) As String
+        Answer(Sub(box)
+                   shown(0) = box.Text
+                   shown(1) = CStr(box.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(box))
+                   PressAccept(box)
+               End Sub)
+        Return shown
+    End Function
+
     Public Sub PressAccept(ByVal dialog As Form)
         CType(dialog.AcceptButton, Button).PerformClick()
     End Sub
-
-    ''' <summary>The text of a MessageBox, as Mono's MessageBoxForm keeps it.</summary>
-    Public Function MessageText(ByVal box As Form) As String
-        Return CStr(box.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(box))
-    End Function
 
     ''' <summary>A click on a toolbar button, which raises tbMain's ButtonClick.</summary>
     Public Sub ClickToolbar(ByVal fm_main As frmMain, ByVal button As ToolBarButton)
