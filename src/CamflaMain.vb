@@ -227,4 +227,20 @@ Module CamflaMain
         End Sub
 
     End Class
+
+    ''' <summary>
+    ''' Lets BinaryFormatter build only the types a CamflaData is made of, so a settings file
+    ''' cannot make it create any other object.
+    ''' </summary>
+    Public Class CamflaDataBinder
+        Inherits System.Runtime.Serialization.SerializationBinder
+        Public Overrides Function BindToType(ByVal assemblyName As String, ByVal typeName As String) As Type
+            Dim t As Type
+            For Each t In New Type() {GetType(CamflaData), GetType(CamflaData.CamflaPattern), _
+                                      GetType(CamflaData.CamflaPatternCollection), GetType(Size), GetType(Color)}
+                If t.FullName = typeName Then Return t
+            Next
+            Throw New System.Runtime.Serialization.SerializationException("A settings file cannot hold " & typeName)
+        End Function
+    End Class
 End Module

@@ -228,11 +228,11 @@ Public Class frmMain
             filename = ofdSetting.FileName
         End If
         Try
-            Dim fs As FileStream = File.Open(filename, FileMode.Open)
-            Dim bnf As New BinaryFormatter
-            gCamflaData = DirectCast(bnf.Deserialize(fs), CamflaData)
-            fs.Close()
-            fs = Nothing
+            Using fs As FileStream = File.Open(filename, FileMode.Open)
+                Dim bnf As New BinaryFormatter
+                bnf.Binder = New CamflaDataBinder
+                gCamflaData = DirectCast(bnf.Deserialize(fs), CamflaData)
+            End Using
         Catch ex As Exception
             MessageBox.Show(ex.Message, "エラー", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try

@@ -28,6 +28,13 @@ Public Class JobTests
             Assert.Equal("エラー", shown(0))
             Assert.True(fm_main.Visible)
         End Using
+
+        gCamflaFile = WriteData(New NotCamflaData)
+        shown = AnswerMessageBox()
+        Using fm_main As frmMain = OpenMain()
+            Assert.Equal("エラー", shown(0))
+            Assert.False(NotCamflaData.Built)
+        End Using
     End Sub
 
     <Fact>
@@ -198,4 +205,14 @@ Public Class JobTests
         End Using
     End Sub
 
+End Class
+
+''' <summary>A type that no settings file holds; it notes when a formatter builds one.</summary>
+<Serializable>
+Public Class NotCamflaData
+    Public Shared Built As Boolean
+    <System.Runtime.Serialization.OnDeserialized>
+    Private Sub Deserialized(ByVal context As System.Runtime.Serialization.StreamingContext)
+        Built = True
+    End Sub
 End Class

@@ -84,7 +84,7 @@ Module TestHelpers
         End Using
     End Function
 
-    Public Function WriteData(ByVal data As CamflaData) As String
+    Public Function WriteData(ByVal data As Object) As String
         Dim filename As String = Path.Combine(NewTempDir(), "start.camfla")
         Using fs As FileStream = File.Create(filename)
             Call New BinaryFormatter().Serialize(fs, data)
