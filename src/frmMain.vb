@@ -101,6 +101,7 @@ Public Class frmMain
 
             drawPattern(g, x, y, xr, yr, col)
         Next
+        g.Dispose()
 
         '完了
         Me.Cursor = Cursors.Default
@@ -198,7 +199,9 @@ Public Class frmMain
                 vcs(ivc) = New Point(cs(ivc).X + arw(cn), cs(ivc).Y + arh(cn))
             Next
 
-            g.FillPolygon(New SolidBrush(color), vcs)
+            Using br As New SolidBrush(color)
+                g.FillPolygon(br, vcs)
+            End Using
 
         Next
 
