@@ -92,7 +92,7 @@ Public Class frmMain
             Dim j As Integer
             Do
                 j = rnd.Next(0, gCamflaData.Pattern.Count)
-                If rnd.Next(1, 10) <= gCamflaData.Pattern(j).Frequency Then
+                If rnd.Next(1, 11) <= gCamflaData.Pattern(j).Frequency Then
                     col = gCamflaData.Pattern(j).Color
                     Exit Do
                 End If
@@ -118,7 +118,7 @@ Public Class frmMain
         nSeed += 1
         If nSeed > 1000 Then nSeed = 1
 
-        Dim rnd As Random = New Random(CType(DateTime.Now.Second * (10000 + nSeed) + DateTime.Now.Millisecond, Int32))
+        Dim rnd As Random = New Random(CType((DateTime.Now.Second + 1) * (10000 + nSeed) + DateTime.Now.Millisecond, Int32))
 
         Dim amplitude As Integer = 0
         Dim freq1 As Integer = 0
@@ -136,17 +136,17 @@ Public Class frmMain
         Dim rx As Double
         Dim ry As Double
 
-        ft = rnd.Next(0, 2)
+        ft = rnd.Next(0, 3)
         '２つの波形を重ねる。各波形の周波数と位相はランダム
         Select Case ft
             Case 0
                 freq2 = rnd.Next(2, 5)
             Case 1
-                freq1 = rnd.Next(0, 1) * 2 + 3
-                freq2 = rnd.Next(0, 1) + 2 + 2
+                freq1 = rnd.Next(0, 2) * 2 + 3
+                freq2 = rnd.Next(0, 2) + 2 + 2
                 amplitude = rnd.Next(0, 4) + 5
             Case 2
-                freq2 = rnd.Next(4, 5)
+                freq2 = rnd.Next(4, 6)
         End Select
         rx = rnd.NextDouble * Math.PI
         ry = rnd.NextDouble * Math.PI
