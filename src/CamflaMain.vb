@@ -113,10 +113,10 @@ Module CamflaMain
         End If
         With fm_setting
             ' The Size setter clamps each side to 100..2000, so a typed width of 50 is stored as
-            ' 100. Non-numeric text throws.
-            gCamflaData.Size = New Size(Convert.ToInt32(.txtWidth.Text), _
-                                        Convert.ToInt32(.txtHeight.Text))
-            gCamflaData.Density = Convert.ToInt32(.txtDensity.Text)
+            ' 100. Empty text reads as 0, so it is clamped the same way.
+            gCamflaData.Size = New Size(Val(.txtWidth.Text), _
+                                        Val(.txtHeight.Text))
+            gCamflaData.Density = Val(.txtDensity.Text)
             gCamflaData.BackColor = .lblShowBackColor.BackColor
             ' Pattern is rebuilt from the list, so list order becomes pattern order.
             gCamflaData.Pattern.Clear()

@@ -94,7 +94,7 @@ Public Class JobTests
                            shown = .txtWidth.Text & "x" & .txtHeight.Text & " " & .txtDensity.Text & " " & _
                                Hex(.lblShowBackColor.BackColor.ToArgb) & " " & _
                                String.Join(",", .ListView1.Items.Cast(Of ListViewItem).Select(Function(i) i.Text & " " & i.SubItems(1).Text))
-                           .txtWidth.Text = "50"
+                           .txtWidth.Text = ""
                            .txtHeight.Text = "300"
                            .txtDensity.Text = "12"
                            .btnAdd.PerformClick()
