@@ -231,7 +231,7 @@ Public Class frmMain
             filename = ofdSetting.FileName
         End If
         Try
-            Using fs As FileStream = File.Open(filename, FileMode.Open)
+            Using fs As FileStream = File.Open(filename, FileMode.Open, FileAccess.Read)
                 Dim bnf As New BinaryFormatter
                 bnf.Binder = New CamflaDataBinder
                 gCamflaData = DirectCast(bnf.Deserialize(fs), CamflaData)
