@@ -42,7 +42,7 @@ Public Class frmMain
     End Sub
 
     '迷彩を配置
-    Private Sub drwaCamfla()
+    Private Sub drawCamfla()
         Dim g As Graphics
         Dim x As Integer, y As Integer
         Dim xr As Integer, yr As Integer
@@ -275,7 +275,7 @@ Public Class frmMain
 
     '迷彩の生成
     Private Sub MenuItem7_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem7.Click
-        drwaCamfla()
+        drawCamfla()
 
     End Sub
 
