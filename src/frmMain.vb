@@ -29,7 +29,7 @@ Public Class frmMain
         g.Clear(Color.White)
         g.SmoothingMode = Drawing2D.SmoothingMode.HighQuality
 
-        Dim rnd As New Random(System.Convert.ToInt32(DateTime.Now.Second * 1000 + DateTime.Now.Millisecond))
+        Dim rnd As New Random(DateTime.Now.Second * 1000 + DateTime.Now.Millisecond)
         Dim tx As Integer = picWork.Width \ 4
         Dim ty As Integer = picWork.Height \ 4
         Dim w2 As Integer = picWork.Width \ 2
@@ -75,7 +75,7 @@ Public Class frmMain
 
         End If
 
-        Dim rnd As New Random(System.Convert.ToInt32(DateTime.Now.Second * 1000 + DateTime.Now.Millisecond))
+        Dim rnd As New Random(DateTime.Now.Second * 1000 + DateTime.Now.Millisecond)
         x = picWork.Width
         y = picWork.Height
 
@@ -118,7 +118,7 @@ Public Class frmMain
         nSeed += 1
         If nSeed > 1000 Then nSeed = 1
 
-        Dim rnd As Random = New Random(CType((DateTime.Now.Second + 1) * (10000 + nSeed) + DateTime.Now.Millisecond, Int32))
+        Dim rnd As Random = New Random((DateTime.Now.Second + 1) * (10000 + nSeed) + DateTime.Now.Millisecond)
 
         Dim amplitude As Integer = 0
         Dim freq1 As Integer = 0
