@@ -19,7 +19,6 @@ Public Class frmMain
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Dim g As Graphics
-        Dim x As Integer, y As Integer
         Dim xr As Integer, yr As Integer
 
         picWork.Size = New Size(gCamflaData.Size.Width * 2, gCamflaData.Size.Height * 2)
@@ -80,7 +79,6 @@ Public Class frmMain
         y = picWork.Height
 
         Dim nMax As Integer
-        nMax = gCamflaData.Density
         nMax = CInt(gCamflaData.Density / 5 * (240 / ((640 * 480) / (x * y))))
 
         Dim col As Color
@@ -125,7 +123,6 @@ Public Class frmMain
         Dim freq2 As Integer = 0
 
         Dim r As Double
-        Dim pt As New Point(0, 0)
         Dim n As Integer
 
 
@@ -156,7 +153,6 @@ Public Class frmMain
         Dim width, height As Integer
         Dim arw(), arh() As Integer
 
-        pt = New Point(0, 0)
         j = 0
         ReDim cs(CInt((Math.PI * 2 + 0.1) / 0.05) - 1)
         ReDim vcs(CInt((Math.PI * 2 + 0.1) / 0.05) - 1)
