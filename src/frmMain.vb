@@ -109,7 +109,7 @@ Public Class frmMain
 
     End Sub
 
-    Private Sub drawPattern(ByVal g As Graphics, ByVal canvasWidth As Integer, ByVal canvasHeight As Integer, _
+    Private Sub drawPattern(ByVal g As Graphics, ByVal width As Integer, ByVal height As Integer, _
                             ByVal x As Integer, ByVal y As Integer, ByVal color As Color)
 
         Static nSeed As Integer = 0
@@ -150,14 +150,11 @@ Public Class frmMain
         n = rnd.Next(10, 50)
 
         Dim cs() As Point, vcs() As Point
-        Dim width, height As Integer
         Dim arw(), arh() As Integer
 
         j = 0
         ReDim cs(CInt((Math.PI * 2 + 0.1) / 0.05) - 1)
         ReDim vcs(CInt((Math.PI * 2 + 0.1) / 0.05) - 1)
-        width = canvasWidth
-        height = canvasHeight
 
         ReDim arw(8), arh(8)
         arw(0) = -width : arh(0) = -height
