@@ -43,11 +43,11 @@ Module CamflaMain
     Public Sub UpdateListView(ByVal listview As ListView)
         Dim i As Integer
         Dim data As New CamflaData
-        For i = 0 To listview.items.count - 1
+        For i = 0 To listview.Items.Count - 1
             data.Pattern.Add(listview.Items(i).SubItems(0).BackColor, Convert.ToInt32(listview.Items(i).SubItems(1).Text))
         Next i
 
-        listview.items.clear()
+        listview.Items.Clear()
         For i = 0 To data.Pattern.Count - 1
             Dim item As New ListViewItem()
             Dim col As Color = data.Pattern.Item(i).Color
